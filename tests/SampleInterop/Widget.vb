@@ -1,0 +1,5 @@
+Public Class Widget
+End Class
+
+Public Class Gadget
+End Class
