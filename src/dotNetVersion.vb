@@ -80,11 +80,10 @@ Public Class dotNetVersion
                 archString = "Framework64"
             End If
 
-            Dim envArch As System.Environment
             Dim windirPath As String
 
             Try
-                windirPath = envArch.GetEnvironmentVariable("windir")
+                windirPath = Environment.GetEnvironmentVariable("windir")
             Catch ex As Exception
                 MessageBox.Show(ex.ToString)
                 windirPath = "C:\Windows"
