@@ -56,15 +56,15 @@ Public Class frmRegisterInteropAssembly
     End Sub
 
     Private Sub PopulateDotNetComboBox()
-        Dim dotNetV1 As dotNetVersion
+        Dim dotNetVersionItem As dotNetVersion
         With Me.cmbDotNetVersion
             .DisplayMember = "versionName"
-            dotNetV1 = New dotNetVersion(dotNetVersion.versionNumberEnum.v1, architectureType)
-            .Items.Add(dotNetV1)
-            dotNetV1 = New dotNetVersion(dotNetVersion.versionNumberEnum.v11, architectureType)
-            .Items.Add(dotNetV1)
-            dotNetV1 = New dotNetVersion(dotNetVersion.versionNumberEnum.v2, architectureType)
-            .Items.Add(dotNetV1)
+            dotNetVersionItem = New dotNetVersion(dotNetVersion.versionNumberEnum.v1, architectureType)
+            .Items.Add(dotNetVersionItem)
+            dotNetVersionItem = New dotNetVersion(dotNetVersion.versionNumberEnum.v11, architectureType)
+            .Items.Add(dotNetVersionItem)
+            dotNetVersionItem = New dotNetVersion(dotNetVersion.versionNumberEnum.v2, architectureType)
+            .Items.Add(dotNetVersionItem)
         End With
     End Sub
 
