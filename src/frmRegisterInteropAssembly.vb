@@ -102,14 +102,14 @@ Public Class frmRegisterInteropAssembly
     ''' </summary>
     Private Sub RegisterInteropAssembly()
         Dim registerCmd As String
-        registerCmd = "" & Chr(34)
+        registerCmd = "" & ControlChars.Quote
         registerCmd = registerCmd & interopAssemblyPath
-        registerCmd = registerCmd & Chr(34)
+        registerCmd = registerCmd & ControlChars.Quote
         registerCmd = registerCmd & " "
         registerCmd = registerCmd & "/tlb:"
-        registerCmd = registerCmd & Chr(34)
+        registerCmd = registerCmd & ControlChars.Quote
         registerCmd = registerCmd & IO.Path.ChangeExtension(interopAssemblyPath, ".tlb")
-        registerCmd = registerCmd & Chr(34)
+        registerCmd = registerCmd & ControlChars.Quote
 
         RunRegasm(registerCmd)
     End Sub
@@ -120,9 +120,9 @@ Public Class frmRegisterInteropAssembly
     Private Sub UnregisterInteropAssembly()
         Dim unregisterCmd As String
         unregisterCmd = "/u "
-        unregisterCmd = unregisterCmd & Chr(34)
+        unregisterCmd = unregisterCmd & ControlChars.Quote
         unregisterCmd = unregisterCmd & interopAssemblyPath
-        unregisterCmd = unregisterCmd & Chr(34)
+        unregisterCmd = unregisterCmd & ControlChars.Quote
 
         RunRegasm(unregisterCmd)
     End Sub
